@@ -128,7 +128,7 @@ Public Class Form1
 	' Pastes the image from the clipboard
 	Public Sub PasteImage()
 		' Test the clipboard to see if an image is avaiable and paste this image if it is
-		If System.Windows.Forms.Clipboard.GetDataObject.GetDataPresent(DataFormats.Bitmap) Then
+		If System.Windows.Forms.Clipboard.GetDataObject?.GetDataPresent(DataFormats.Bitmap) Then
 			' With no bitmap on the clipboard the previous image stays, and callers still refresh
 			' the end fields from it.
 			barcode.Image = CType(Clipboard.GetDataObject().GetData(DataFormats.Bitmap), Image)
@@ -232,8 +232,8 @@ Public Class Form1
 		Dim ye As Integer = Convert.ToInt32(txtYEnd.Text)
 
 		' Validate end points with actual end and beginning points
-		' If the x or y begginning point is greater than the back end or the end is less than point 0, 0 go back to the whole file
-		If xs > barcode.Image.Width Or txtXStart.Text = "" Or xe > barcode.Image.Width Or txtXEnd.Text = "" Or ys > barcode.Image.Height Or txtYStart.Text = "" Or ye > barcode.Image.Height Or txtYEnd.Text = "" Or xs > xe Or ys > ye Then
+		' If a point lies outside the image, or the beginning point is not before the end, go back to the whole file
+		If xs < 0 Or xs > barcode.Image.Width Or txtXStart.Text = "" Or xe > barcode.Image.Width Or txtXEnd.Text = "" Or ys < 0 Or ys > barcode.Image.Height Or txtYStart.Text = "" Or ye > barcode.Image.Height Or txtYEnd.Text = "" Or xs >= xe Or ys >= ye Then
 			xs = 0 'Set Start Point to beginning
 			txtXStart.Text = "0"
 			ys = 0 'Set Start Point to beginning
@@ -247,23 +247,22 @@ Public Class Form1
 
 		'Calculate Quadrants
 		If rbUpperLeft.Checked = True Then
-			' Quadrants halve the end values, not the span between start and end. For a 200x100
-			' selection, Upper Left gives 0..100 by 0..50. With xs = 40 and xe = 200 it gives
-			' 40..100.
-			xe = CInt(xe / 2)
-			ye = CInt(ye / 2)
+			' Quadrants halve the area between start and end. For a 200x100 selection, Upper Left
+			' gives 0..100 by 0..50. With xs = 40 and xe = 200 it gives 40..120.
+			xe = CInt((xs + xe) / 2)
+			ye = CInt((ys + ye) / 2)
 		ElseIf rbUpperRight.Checked = True Then
-			' Upper Right starts at half of xe. For 200x100 the result is x 100..200 and y 0..50,
-			' so w = 100 and l = 50.
-			xs = CInt(xe / 2)
-			ye = CInt(ye / 2)
+			' Upper Right starts halfway from xs to xe. For 200x100 the result is x 100..200 and
+			' y 0..50, so w = 100 and l = 50.
+			xs = CInt((xs + xe) / 2)
+			ye = CInt((ys + ye) / 2)
 		ElseIf rbDownwardLeft.Checked = True Then
-			xe = CInt(xe / 2)
-			ys = CInt(ye / 2)
+			xe = CInt((xs + xe) / 2)
+			ys = CInt((ys + ye) / 2)
 		ElseIf rbDownwardRight.Checked = True Then
-			' CInt rounds halves to even, so xe = 101 gives 50 and xe = 103 gives 52.
-			xs = CInt(xe / 2)
-			ys = CInt(ye / 2)
+			' CInt rounds halves to even, so xs = 0 and xe = 101 give 50, xe = 103 gives 52.
+			xs = CInt((xs + xe) / 2)
+			ys = CInt((ys + ye) / 2)
 		End If
 
 		' Calculate width and length for the generated Bitmap.  
