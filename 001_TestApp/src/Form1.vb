@@ -191,7 +191,7 @@ Public Class Form1
         If (txtAngle.Text = Nothing) Then
             reader.Angle() = 0
         Else
-            reader.Angle() = Convert.ToInt32(txtAngle.Text)
+            reader.Angle() = Val(txtAngle.Text)
         End If
     End Sub
 
@@ -202,7 +202,7 @@ Public Class Form1
         If (txtAngleTolerance.Text = Nothing) Then
             reader.AngleTolerance() = 0
         Else
-            reader.AngleTolerance() = Convert.ToInt32(txtAngleTolerance.Text)
+            reader.AngleTolerance() = Val(txtAngleTolerance.Text)
         End If
     End Sub
 

@@ -78,6 +78,8 @@ Public Class Form1Tests
             form.txtAngleTolerance.Text = "0"
             form.btnReadBarcode.PerformClick()
             Assert.Equal("", form.txtDecodedData.Text)
+            ' Typing a negative angle passes through a lone "-".
+            form.txtAngle.Text = "-"
             form.txtAngle.Text = "30"
             form.btnReadBarcode.PerformClick()
             Assert.Equal("TILT", form.txtDecodedData.Text)
