@@ -19,6 +19,18 @@ Public Class Form1Tests
         Return {form.txtDecodedData.Text, form.txtSymbology.Text, form.txtBarPattern.Text}
     End Function
 
+    Private Shared Function Area(form As Form1) As String()
+        Return {form.txtXStart.Text, form.txtYStart.Text, form.txtXEnd.Text, form.txtYEnd.Text}
+    End Function
+
+    Private Shared Sub SetArea(form As Form1, xStart As String, yStart As String, xEnd As String, yEnd As String)
+        form.TabControl1.SelectedTab = form.tbpImage
+        form.txtXStart.Text = xStart
+        form.txtYStart.Text = yStart
+        form.txtXEnd.Text = xEnd
+        form.txtYEnd.Text = yEnd
+    End Sub
+
     <Fact>
     Public Sub ReadButtonsFillTheirBoxes()
         Using form = ShownWith("code39.png")
@@ -90,16 +102,12 @@ Public Class Form1Tests
     Public Sub PartialImageCropsTheArea()
         Using form = ShownWith("code39.png")
             Dim whole = CType(form.barcode.Image, Bitmap)
-            form.TabControl1.SelectedTab = form.tbpImage
-            form.txtXStart.Text = "40"
-            form.txtYStart.Text = "10"
-            form.txtXEnd.Text = "200"
-            form.txtYEnd.Text = "100"
+            SetArea(form, "40", "10", "200", "100")
             form.btnGetPartialImg.PerformClick()
             Dim part = CType(form.barcode.Image, Bitmap)
             Assert.Equal(New Size(160, 90), part.Size)
             Assert.Equal(whole.GetPixel(40 + 25, 10 + 30), part.GetPixel(25, 30))
-            Assert.Equal({"0", "0", "160", "90"}, {form.txtXStart.Text, form.txtYStart.Text, form.txtXEnd.Text, form.txtYEnd.Text})
+            Assert.Equal({"0", "0", "160", "90"}, Area(form))
         End Using
     End Sub
 
@@ -107,11 +115,7 @@ Public Class Form1Tests
     Public Sub QuadrantLocksTheFieldsAndCropsThatQuarterOfTheArea()
         Using form = ShownWith("code39.png")
             Dim whole = CType(form.barcode.Image, Bitmap)
-            form.TabControl1.SelectedTab = form.tbpImage
-            form.txtXStart.Text = "40"
-            form.txtYStart.Text = "10"
-            form.txtXEnd.Text = "200"
-            form.txtYEnd.Text = "100"
+            SetArea(form, "40", "10", "200", "100")
             form.rbDownwardRight.Checked = True
             Assert.True(form.txtXStart.ReadOnly AndAlso form.txtYEnd.ReadOnly)
             form.btnGetPartialImg.PerformClick()
@@ -124,19 +128,17 @@ Public Class Form1Tests
     End Sub
 
     <Theory>
-    <InlineData("x", "0")>
-    <InlineData("300", "0")>
-    <InlineData("-5", "0")>
-    <InlineData("272", "272")>
+    <InlineData("x", "200")>
+    <InlineData("-5", "200")>
+    <InlineData("0", "300")>
+    <InlineData("200", "200")>
     Public Sub BadFieldsResetToTheWholeImage(xStart As String, xEnd As String)
         Using form = ShownWith("code39.png")
             Dim whole = form.barcode.Image
-            form.TabControl1.SelectedTab = form.tbpImage
-            form.txtXStart.Text = xStart
-            form.txtXEnd.Text = xEnd
+            SetArea(form, xStart, "0", xEnd, "116")
             form.btnGetPartialImg.PerformClick()
             Assert.Same(whole, form.barcode.Image)
-            Assert.Equal({"0", "0", "272", "116"}, {form.txtXStart.Text, form.txtYStart.Text, form.txtXEnd.Text, form.txtYEnd.Text})
+            Assert.Equal({"0", "0", "272", "116"}, Area(form))
         End Using
     End Sub
 
