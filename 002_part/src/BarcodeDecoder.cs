@@ -109,7 +109,7 @@ namespace IDAutomation.BarcodeDecoder
 				double across = (Math.Abs(w * dy) + Math.Abs(h * dx)) / 2, along = (Math.Abs(w * dx) + Math.Abs(h * dy)) / 2;
 				for (int k = 0; k < LinesPerAngle; k++)
 				{
-					// From the middle outwards: k = 0, 1, 2, ... gives offsets 0, +1, -1, ...
+					// From the middle outwards: k = 0, 1, 2, 3, ... gives offsets 0, -1, +1, -2, ...
 					double offset = across * ((k + 1) / 2) * (k % 2 == 0 ? 1 : -1) * 2 / (LinesPerAngle + 1);
 					double x0 = (w - 1) / 2.0 - offset * dy, y0 = (h - 1) / 2.0 + offset * dx;
 					var samples = new List<double>();
@@ -509,8 +509,6 @@ namespace IDAutomation.BarcodeDecoder
 
 		string[] ReadUpcEan(double[] runs, int b)
 		{
-			if (b + 3 >= runs.Length)
-				return null;
 			var digits = new StringBuilder();
 			var parity = new StringBuilder();
 			var pattern = new StringBuilder("111");
