@@ -63,7 +63,10 @@ Public Class Form1
 			If .ShowDialog = DialogResult.OK Then
 				' The end fields are set to the full image size, so a crop with default start
 				' fields covers the whole image.
+				' The image it replaces is released, which frees its file.
+				Dim previous As Image = barcode.Image
 				Me.barcode.Image = Image.FromFile(.FileName)
+				previous?.Dispose()
 				txtXEnd.Text = barcode.Image.Width.ToString
 				txtYEnd.Text = barcode.Image.Height.ToString
 			End If
@@ -211,7 +214,8 @@ Public Class Form1
 		' Exit if barcode is blank
 		If barcode.Image Is Nothing Then Exit Sub
 
-		'Copy the whole image
+		'Copy the whole image, releasing the copy from the click before
+		copy?.Dispose()
 		copy = New Bitmap(barcode.Image, barcode.Image.Width, barcode.Image.Height)
 
 		Dim x, y As Integer
@@ -226,10 +230,10 @@ Public Class Form1
 		End If
 
 		' Assign variables for inputs
-		Dim xs As Integer = Convert.ToInt32(txtXStart.Text)
-		Dim ys As Integer = Convert.ToInt32(txtYStart.Text)
-		Dim xe As Integer = Convert.ToInt32(txtXEnd.Text)
-		Dim ye As Integer = Convert.ToInt32(txtYEnd.Text)
+		Dim xs As Integer = CInt(txtXStart.Text)
+		Dim ys As Integer = CInt(txtYStart.Text)
+		Dim xe As Integer = CInt(txtXEnd.Text)
+		Dim ye As Integer = CInt(txtYEnd.Text)
 
 		' Validate end points with actual end and beginning points
 		' If a point lies outside the image, or the beginning point is not before the end, go back to the whole file
@@ -289,8 +293,10 @@ Public Class Form1
 		Next x
 
 
-		' Assign the new bitmap to the picturebox
+		' Assign the new bitmap to the picturebox and release the image it replaces
+		Dim previous As Image = barcode.Image
 		barcode.Image = partialImage
+		previous.Dispose()
 
 		' Fill out x and y start and endpoints
 		txtXStart.Text = "0"

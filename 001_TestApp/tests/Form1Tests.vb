@@ -87,7 +87,8 @@ Public Class Form1Tests
             ' The designer's Angle 0 and Tolerance 20 reach 20 degrees, within 10 of the tilt.
             form.btnReadBarcode.PerformClick()
             Assert.Equal("TILT", form.txtDecodedData.Text)
-            form.txtAngleTolerance.Text = "0"
+            ' A partly typed tolerance, such as a lone "-", counts as 0.
+            form.txtAngleTolerance.Text = "-"
             form.btnReadBarcode.PerformClick()
             Assert.Equal("", form.txtDecodedData.Text)
             ' Typing a negative angle passes through a lone "-".
@@ -101,12 +102,13 @@ Public Class Form1Tests
     <Fact>
     Public Sub PartialImageCropsTheArea()
         Using form = ShownWith("code39.png")
-            Dim whole = CType(form.barcode.Image, Bitmap)
-            SetArea(form, "40", "10", "200", "100")
+            Dim pixel = CType(form.barcode.Image, Bitmap).GetPixel(40 + 25, 10 + 30)
+            ' A decimal end is rounded to a whole pixel.
+            SetArea(form, "40", "10", "200", "99.6")
             form.btnGetPartialImg.PerformClick()
             Dim part = CType(form.barcode.Image, Bitmap)
             Assert.Equal(New Size(160, 90), part.Size)
-            Assert.Equal(whole.GetPixel(40 + 25, 10 + 30), part.GetPixel(25, 30))
+            Assert.Equal(pixel, part.GetPixel(25, 30))
             Assert.Equal({"0", "0", "160", "90"}, Area(form))
         End Using
     End Sub
@@ -114,14 +116,15 @@ Public Class Form1Tests
     <Fact>
     Public Sub QuadrantLocksTheFieldsAndCropsThatQuarterOfTheArea()
         Using form = ShownWith("code39.png")
-            Dim whole = CType(form.barcode.Image, Bitmap)
-            SetArea(form, "40", "10", "200", "100")
-            form.rbDownwardRight.Checked = True
+            Dim pixel = CType(form.barcode.Image, Bitmap).GetPixel(150, 60)
+            ' The starts lie beyond half of the ends.
+            SetArea(form, "150", "60", "250", "110")
+            form.rbUpperLeft.Checked = True
             Assert.True(form.txtXStart.ReadOnly AndAlso form.txtYEnd.ReadOnly)
             form.btnGetPartialImg.PerformClick()
             Dim part = CType(form.barcode.Image, Bitmap)
-            Assert.Equal(New Size(80, 45), part.Size)
-            Assert.Equal(whole.GetPixel(120, 55), part.GetPixel(0, 0))
+            Assert.Equal(New Size(50, 25), part.Size)
+            Assert.Equal(pixel, part.GetPixel(0, 0))
             form.btnClear.PerformClick()
             Assert.False(form.txtXStart.ReadOnly OrElse form.txtYEnd.ReadOnly)
         End Using
