@@ -327,7 +327,7 @@ namespace IDAutomation.BarcodeDecoder
 		string[] ReadCode39(double[] runs, int b)
 		{
 			var pattern = new StringBuilder();
-			string text = ReadDiscrete(runs, b, LookupTables.TableOne, 9, "*", pattern);
+			string text = ReadDiscrete(runs, b, LookupTables.Code39Patterns, 9, "*", pattern);
 			if (text == null)
 				return null;
 			if (Code39FullAscii)
@@ -344,9 +344,9 @@ namespace IDAutomation.BarcodeDecoder
 			for (int i = 0; i < text.Length; i++)
 			{
 				string pair = i + 1 < text.Length ? text.Substring(i, 2) : null;
-				if (pair != null && LookupTables.TableTwo.ContainsKey(pair))
+				if (pair != null && LookupTables.FullAsciiPairs.ContainsKey(pair))
 				{
-					ascii.Append((string)LookupTables.TableTwo[pair]);
+					ascii.Append((string)LookupTables.FullAsciiPairs[pair]);
 					i++;
 				}
 				else
@@ -358,43 +358,43 @@ namespace IDAutomation.BarcodeDecoder
 		string[] ReadCodabar(double[] runs, int b)
 		{
 			var pattern = new StringBuilder();
-			string text = ReadDiscrete(runs, b, LookupTables.TableEleven, 7, "ABCD", pattern);
+			string text = ReadDiscrete(runs, b, LookupTables.CodabarPatterns, 7, "ABCD", pattern);
 			return text == null ? null : new[] { text, "Codabar", pattern.ToString() };
 		}
 
 		string[] ReadCode11(double[] runs, int b)
 		{
 			var pattern = new StringBuilder();
-			string text = ReadDiscrete(runs, b, LookupTables.TableTwelve, 5, "*", pattern);
+			string text = ReadDiscrete(runs, b, LookupTables.Code11Patterns, 5, "*", pattern);
 			return text == null ? null : new[] { text, "Code 11", pattern.ToString() };
 		}
 
 		string[] ReadCode128(double[] runs, int b)
 		{
 			string key = Modules(runs, b, 6, 11);
-			if (key == null || !LookupTables.TableThree.ContainsKey(key) || (int)LookupTables.TableThree[key] < 103)
+			if (key == null || !LookupTables.Code128Patterns.ContainsKey(key) || (int)LookupTables.Code128Patterns[key] < 103)
 				return null;
 			double unit = Sum(runs, b, 6) / 11;
 			if (!Quiet(runs, b - 1, unit))
 				return null;
 			var pattern = new StringBuilder(key);
-			var values = new List<int> { (int)LookupTables.TableThree[key] };
+			var values = new List<int> { (int)LookupTables.Code128Patterns[key] };
 			int pos = b + 6;
 			for (; ; pos += 6)
 			{
 				key = Modules(runs, pos, 6, 11);
 				if (key == null || !Near(Sum(runs, pos, 6) / 11, unit))
 					return null;
-				if (!LookupTables.TableThree.ContainsKey(key))
+				if (!LookupTables.Code128Patterns.ContainsKey(key))
 					break;
-				int value = (int)LookupTables.TableThree[key];
+				int value = (int)LookupTables.Code128Patterns[key];
 				if (value >= 103)
 					return null;
 				values.Add(value);
 				pattern.Append(key);
 			}
 			key = Modules(runs, pos, 7, 13);
-			if (key == null || (int?)LookupTables.TableThree[key] != 106 || !Quiet(runs, pos + 7, unit) || values.Count < 3)
+			if (key == null || (int?)LookupTables.Code128Patterns[key] != 106 || !Quiet(runs, pos + 7, unit) || values.Count < 3)
 				return null;
 			pattern.Append(key);
 
@@ -435,7 +435,7 @@ namespace IDAutomation.BarcodeDecoder
 		string[] ReadCode93(double[] runs, int b)
 		{
 			string key = Modules(runs, b, 6, 9);
-			if (key == null || (int?)LookupTables.TableFour[key] != 47)
+			if (key == null || (int?)LookupTables.Code93Patterns[key] != 47)
 				return null;
 			double unit = Sum(runs, b, 6) / 9;
 			if (!Quiet(runs, b - 1, unit))
@@ -446,12 +446,12 @@ namespace IDAutomation.BarcodeDecoder
 			for (; ; pos += 6)
 			{
 				key = Modules(runs, pos, 6, 9);
-				if (key == null || !LookupTables.TableFour.ContainsKey(key) || !Near(Sum(runs, pos, 6) / 9, unit))
+				if (key == null || !LookupTables.Code93Patterns.ContainsKey(key) || !Near(Sum(runs, pos, 6) / 9, unit))
 					return null;
 				pattern.Append(key);
-				if ((int)LookupTables.TableFour[key] == 47)
+				if ((int)LookupTables.Code93Patterns[key] == 47)
 					break;
-				values.Add((int)LookupTables.TableFour[key]);
+				values.Add((int)LookupTables.Code93Patterns[key]);
 			}
 			// The stop character's termination bar.
 			if (values.Count < 3 || !Guard(runs, pos + 6, 1, unit) || !Quiet(runs, pos + 7, unit))
@@ -479,9 +479,9 @@ namespace IDAutomation.BarcodeDecoder
 				if (i + 1 >= values.Count - 2 || values[i + 1] >= 43)
 					return null;
 				string pair = "$%/+"[values[i] - 43] + Code93Characters[values[++i]].ToString();
-				if (!LookupTables.TableTwo.ContainsKey(pair))
+				if (!LookupTables.FullAsciiPairs.ContainsKey(pair))
 					return null;
-				text.Append((string)LookupTables.TableTwo[pair]);
+				text.Append((string)LookupTables.FullAsciiPairs[pair]);
 			}
 			return new[] { text.ToString(), "Code 93", pattern.ToString() };
 		}
@@ -513,7 +513,7 @@ namespace IDAutomation.BarcodeDecoder
 			var parity = new StringBuilder();
 			var pattern = new StringBuilder("111");
 			int left = 0;
-			while (left < 6 && ReadDigits(runs, b + 3 + 4 * left, 1, digits, parity, pattern, LookupTables.TableFive, LookupTables.TableSix))
+			while (left < 6 && ReadDigits(runs, b + 3 + 4 * left, 1, digits, parity, pattern, LookupTables.UpcEanLCodes, LookupTables.UpcEanGCodes))
 				left++;
 			if (left < 4)
 				return null;
@@ -526,9 +526,9 @@ namespace IDAutomation.BarcodeDecoder
 			if (left == 6 && Guard(runs, pos, 6, unit) && Quiet(runs, pos + 6, unit))
 			{
 				// UPC-E: the parity of its six digits gives the number system and the check digit.
-				if (!LookupTables.TableNine.ContainsKey(parity.ToString()))
+				if (!LookupTables.UpcESystemAndCheck.ContainsKey(parity.ToString()))
 					return null;
-				int value = (int)LookupTables.TableNine[parity.ToString()];
+				int value = (int)LookupTables.UpcESystemAndCheck[parity.ToString()];
 				digits.Insert(0, value / 10).Append(value % 10);
 				pattern.Append("111111");
 				name = "UPC-E";
@@ -542,7 +542,7 @@ namespace IDAutomation.BarcodeDecoder
 				parity.Length = left;
 				pattern.Length = 3 + 4 * left;
 				pattern.Append("11111");
-				if (!Guard(runs, pos, 5, unit) || !ReadDigits(runs, pos + 5, left, digits, new StringBuilder(), pattern, LookupTables.TableSeven)
+				if (!Guard(runs, pos, 5, unit) || !ReadDigits(runs, pos + 5, left, digits, new StringBuilder(), pattern, LookupTables.UpcEanRCodes)
 					|| !Guard(runs, pos + 5 + 4 * left, 3, unit) || !Quiet(runs, pos + 8 + 4 * left, unit))
 					return null;
 				pattern.Append("111");
@@ -554,9 +554,9 @@ namespace IDAutomation.BarcodeDecoder
 				}
 				else
 				{
-					if (!LookupTables.TableEight.ContainsKey(parity.ToString()))
+					if (!LookupTables.Ean13FirstDigits.ContainsKey(parity.ToString()))
 						return null;
-					digits.Insert(0, (int)LookupTables.TableEight[parity.ToString()]);
+					digits.Insert(0, (int)LookupTables.Ean13FirstDigits[parity.ToString()]);
 					name = digits[0] == '0' ? "UPC-A" : "EAN-13";
 				}
 			}
@@ -612,13 +612,13 @@ namespace IDAutomation.BarcodeDecoder
 					return new[] { text.ToString(), "Interleaved 2 of 5", pattern.Append(stop).ToString() };
 				// The bars carry one digit and the spaces between them the next.
 				string bars = NarrowWide(runs, pos, 5, 2), spaces = NarrowWide(runs, pos + 1, 5, 2);
-				if (bars == null || spaces == null || !LookupTables.TableTen.ContainsKey(bars) || !LookupTables.TableTen.ContainsKey(spaces))
+				if (bars == null || spaces == null || !LookupTables.TwoOfFiveDigits.ContainsKey(bars) || !LookupTables.TwoOfFiveDigits.ContainsKey(spaces))
 					return null;
 				if (pair == 0)
 					pair = Sum(runs, pos, 10);
 				else if (!Near(Sum(runs, pos, 10), pair))
 					return null;
-				text.Append((int)LookupTables.TableTen[bars]).Append((int)LookupTables.TableTen[spaces]);
+				text.Append((int)LookupTables.TwoOfFiveDigits[bars]).Append((int)LookupTables.TwoOfFiveDigits[spaces]);
 				for (int k = 0; k < 5; k++)
 					pattern.Append(bars[k]).Append(spaces[k]);
 			}
@@ -642,9 +642,9 @@ namespace IDAutomation.BarcodeDecoder
 					return new[] { text.ToString(), "Code 2 of 5", pattern.Append(stop).ToString() };
 				string digit = Split(runs, pos, 10, 1, threshold);
 				string bars = Split(runs, pos, 5, 2, threshold);
-				if (digit == null || Split(runs, pos + 1, 5, 2, threshold) != "11111" || !LookupTables.TableTen.ContainsKey(bars))
+				if (digit == null || Split(runs, pos + 1, 5, 2, threshold) != "11111" || !LookupTables.TwoOfFiveDigits.ContainsKey(bars))
 					return null;
-				text.Append((int)LookupTables.TableTen[bars]);
+				text.Append((int)LookupTables.TwoOfFiveDigits[bars]);
 				pattern.Append(digit);
 			}
 		}
@@ -664,9 +664,9 @@ namespace IDAutomation.BarcodeDecoder
 				if (stop == "121" && text.Length > 0 && Quiet(runs, pos + 3, narrow))
 					return new[] { text.ToString(), "MSI Plessey", pattern.Append(stop).ToString() };
 				string key = Split(runs, pos, 8, 1, threshold);
-				if (key == null || !LookupTables.TableThirteen.ContainsKey(key))
+				if (key == null || !LookupTables.MsiPatterns.ContainsKey(key))
 					return null;
-				text.Append((int)LookupTables.TableThirteen[key]);
+				text.Append((int)LookupTables.MsiPatterns[key]);
 				pattern.Append(key);
 			}
 		}
@@ -681,91 +681,91 @@ namespace IDAutomation.BarcodeDecoder
 		/// </summary>
 		static void FillTables()
 		{
-			if (LookupTables.TableOne != null)
+			if (LookupTables.Code39Patterns != null)
 				return;
 			// Two of five bars wide, for the digits 1 to 9 and 0: 2 of 5 and the bars of Code 39.
 			string[] twoOfFive = { "21112", "12112", "22111", "11212", "21211", "12211", "11122", "21121", "12121", "11221" };
-			LookupTables.TableTen = new Hashtable();
+			LookupTables.TwoOfFiveDigits = new Hashtable();
 			for (int i = 0; i < 10; i++)
-				LookupTables.TableTen[twoOfFive[i]] = (i + 1) % 10;
+				LookupTables.TwoOfFiveDigits[twoOfFive[i]] = (i + 1) % 10;
 
 			// Code 39: the bars as in 2 of 5, with one wide space at a place that the group of ten
 			// sets; $ / + % have narrow bars and three wide spaces.
-			LookupTables.TableOne = new Hashtable();
+			LookupTables.Code39Patterns = new Hashtable();
 			string[] groups = { "1234567890", "ABCDEFGHIJ", "KLMNOPQRST", "UVWXYZ-. *" };
 			for (int g = 0; g < 4; g++)
 				for (int i = 0; i < 10; i++)
-					LookupTables.TableOne[Interleave(twoOfFive[i], "1111".Remove(g == 3 ? 0 : g + 1, 1).Insert(g == 3 ? 0 : g + 1, "2"))] = groups[g][i];
+					LookupTables.Code39Patterns[Interleave(twoOfFive[i], "1111".Remove(g == 3 ? 0 : g + 1, 1).Insert(g == 3 ? 0 : g + 1, "2"))] = groups[g][i];
 			string symbols = "%+/$";
 			for (int i = 0; i < 4; i++)
-				LookupTables.TableOne[Interleave("11111", "2222".Remove(i, 1).Insert(i, "1"))] = symbols[i];
+				LookupTables.Code39Patterns[Interleave("11111", "2222".Remove(i, 1).Insert(i, "1"))] = symbols[i];
 
 			// Full ASCII: the pair of a shift character and a letter stands for one ASCII character.
-			LookupTables.TableTwo = new Hashtable();
+			LookupTables.FullAsciiPairs = new Hashtable();
 			string percent = "\u001b\u001c\u001d\u001e\u001f;<=>?[\\]^_{|}~\u007f\0@`\u007f\u007f\u007f";
 			for (int i = 0; i < 26; i++)
 			{
 				char letter = (char)('A' + i);
-				LookupTables.TableTwo["$" + letter] = ((char)(i + 1)).ToString();
-				LookupTables.TableTwo["%" + letter] = percent[i].ToString();
-				LookupTables.TableTwo["+" + letter] = char.ToLower(letter).ToString();
+				LookupTables.FullAsciiPairs["$" + letter] = ((char)(i + 1)).ToString();
+				LookupTables.FullAsciiPairs["%" + letter] = percent[i].ToString();
+				LookupTables.FullAsciiPairs["+" + letter] = char.ToLower(letter).ToString();
 				if (i < 15)
-					LookupTables.TableTwo["/" + letter] = ((char)('!' + i)).ToString();
+					LookupTables.FullAsciiPairs["/" + letter] = ((char)('!' + i)).ToString();
 			}
-			LookupTables.TableTwo["/Z"] = ":";
+			LookupTables.FullAsciiPairs["/Z"] = ":";
 
-			LookupTables.TableThree = Numbered(
+			LookupTables.Code128Patterns = Numbered(
 				"212222222122222221121223121322131222122213122312132212221213221312231212112232122132122231113222123122123221223211221132" +
 				"221231213212223112312131311222321122321221312212322112322211212123212321232121111323131123131321112313132113132311211313" +
 				"231113231311112133112331132131113123113321133121313121211331231131213113213311213131311123311321331121312113312311332111" +
 				"314111221411431111111224111422121124121421141122141221112214112412122114122411142112142211241211221114413111241112134111" +
 				"111242121142121241114212124112124211411212421112421211212141214121412121111143111341131141114113114311411113411311113141" +
 				"114131311141411131211412211214211232", 6);
-			LookupTables.TableThree["2331112"] = 106;
-			LookupTables.TableFour = Numbered(
+			LookupTables.Code128Patterns["2331112"] = 106;
+			LookupTables.Code93Patterns = Numbered(
 				"131112111213111312111411121113121212121311111114131211141111211113211212211311221112221211231111112113112212112311122112" +
 				"132111111123111222111321121122131121212112212211211122211221221121222111112122112221122121123111121131311112311211321111" +
 				"112131113121211131121221312111311121122211111141", 6);
 
 			// UPC/EAN digits: L from the left half, G its mirror image, and R like L from the right.
-			LookupTables.TableFive = Numbered("3211222121221411113212311114131212133112", 4);
-			LookupTables.TableSix = new Hashtable();
-			LookupTables.TableSeven = new Hashtable();
-			foreach (DictionaryEntry entry in LookupTables.TableFive)
+			LookupTables.UpcEanLCodes = Numbered("3211222121221411113212311114131212133112", 4);
+			LookupTables.UpcEanGCodes = new Hashtable();
+			LookupTables.UpcEanRCodes = new Hashtable();
+			foreach (DictionaryEntry entry in LookupTables.UpcEanLCodes)
 			{
 				var mirror = ((string)entry.Key).ToCharArray();
 				Array.Reverse(mirror);
-				LookupTables.TableSix[new string(mirror)] = entry.Value;
-				LookupTables.TableSeven[entry.Key] = entry.Value;
+				LookupTables.UpcEanGCodes[new string(mirror)] = entry.Value;
+				LookupTables.UpcEanRCodes[entry.Key] = entry.Value;
 			}
 			// The parity of EAN-13's left half gives its first digit; that of UPC-E's six digits its
 			// check digit, inverted for number system 1 (value 10 + the check digit).
-			LookupTables.TableEight = Numbered("LLLLLLLLGLGGLLGGLGLLGGGLLGLLGGLGGLLGLGGGLLLGLGLGLGLGGLLGGLGL", 6);
-			LookupTables.TableNine = new Hashtable();
+			LookupTables.Ean13FirstDigits = Numbered("LLLLLLLLGLGGLLGGLGLLGGGLLGLLGGLGGLLGLGGGLLLGLGLGLGLGGLLGGLGL", 6);
+			LookupTables.UpcESystemAndCheck = new Hashtable();
 			foreach (DictionaryEntry entry in Numbered("GGGLLLGGLGLLGGLLGLGGLLLGGLGGLLGLLGGLGLLLGGGLGLGLGLGLLGGLLGLG", 6))
 			{
-				LookupTables.TableNine[entry.Key] = entry.Value;
-				LookupTables.TableNine[((string)entry.Key).Replace('L', 'l').Replace('G', 'L').Replace('l', 'G')] = 10 + (int)entry.Value;
+				LookupTables.UpcESystemAndCheck[entry.Key] = entry.Value;
+				LookupTables.UpcESystemAndCheck[((string)entry.Key).Replace('L', 'l').Replace('G', 'L').Replace('l', 'G')] = 10 + (int)entry.Value;
 			}
 
 			// Codabar and Code 11 characters, 1 for a narrow and 2 for a wide element.
-			LookupTables.TableEleven = new Hashtable();
+			LookupTables.CodabarPatterns = new Hashtable();
 			string codabar = "11111221111221111211222111111121121211112112111121211211122111121121111112211112211121112122121112212121111212121122121121211211121221112221";
 			for (int i = 0; i < 20; i++)
-				LookupTables.TableEleven[codabar.Substring(7 * i, 7)] = "0123456789-$:/.+ABCD"[i];
-			LookupTables.TableTwelve = new Hashtable();
+				LookupTables.CodabarPatterns[codabar.Substring(7 * i, 7)] = "0123456789-$:/.+ABCD"[i];
+			LookupTables.Code11Patterns = new Hashtable();
 			string code11 = "111122111212112221111121221211122111112221121211111121111221";
 			for (int i = 0; i < 12; i++)
-				LookupTables.TableTwelve[code11.Substring(5 * i, 5)] = "0123456789-*"[i];
+				LookupTables.Code11Patterns[code11.Substring(5 * i, 5)] = "0123456789-*"[i];
 
 			// MSI Plessey: four bits a digit, 0 a narrow bar and a wide space, 1 the reverse.
-			LookupTables.TableThirteen = new Hashtable();
+			LookupTables.MsiPatterns = new Hashtable();
 			for (int i = 0; i < 10; i++)
 			{
 				var key = new StringBuilder();
 				for (int bit = 3; bit >= 0; bit--)
 					key.Append((i >> bit & 1) == 1 ? "21" : "12");
-				LookupTables.TableThirteen[key.ToString()] = i;
+				LookupTables.MsiPatterns[key.ToString()] = i;
 			}
 		}
 

@@ -1,39 +1,39 @@
 using System.Collections;
 
 /// <summary>
-/// Sixteen static Hashtable fields with no initializer, so each stays null until assigned
-/// elsewhere; reading one before that throws NullReferenceException.
+/// The decoder's pattern tables, which BarcodeDecoder fills on its first read; the last three
+/// stay unused.
 /// </summary>
 internal class LookupTables
 {
 	/// <summary>
-	/// Hashtable takes untyped keys and values, so callers must cast entries back.
+	/// Code 39's characters keyed by their element widths, 1 for narrow and 2 for wide.
 	/// </summary>
-	internal static Hashtable TableOne;
+	internal static Hashtable Code39Patterns;
 
-	internal static Hashtable TableTwo;
+	internal static Hashtable FullAsciiPairs;
 
-	internal static Hashtable TableThree;
+	internal static Hashtable Code128Patterns;
 
-	internal static Hashtable TableFour;
+	internal static Hashtable Code93Patterns;
 
-	internal static Hashtable TableFive;
+	internal static Hashtable UpcEanLCodes;
 
-	internal static Hashtable TableSix;
+	internal static Hashtable UpcEanGCodes;
 
-	internal static Hashtable TableSeven;
+	internal static Hashtable UpcEanRCodes;
 
-	internal static Hashtable TableEight;
+	internal static Hashtable Ean13FirstDigits;
 
-	internal static Hashtable TableNine;
+	internal static Hashtable UpcESystemAndCheck;
 
-	internal static Hashtable TableTen;
+	internal static Hashtable TwoOfFiveDigits;
 
-	internal static Hashtable TableEleven;
+	internal static Hashtable CodabarPatterns;
 
-	internal static Hashtable TableTwelve;
+	internal static Hashtable Code11Patterns;
 
-	internal static Hashtable TableThirteen;
+	internal static Hashtable MsiPatterns;
 
 	internal static Hashtable TableFourteen;
 
