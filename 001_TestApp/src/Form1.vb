@@ -30,10 +30,9 @@ Public Class Form1
         ' Make sure the options are set before recognizing the barcode
         SetCheckBoxes()
 
-        Dim data(2) As String
+        Dim data As String() = reader.ReadBarcode(barcode.Image)
         ' Index 0 holds the decoded text, 1 the symbology and 2 the bar pattern, as the three text
         ' boxes show.
-        data = reader.ReadBarcode(barcode.Image)
         txtDecodedData.Text = data(0)
         txtSymbology.Text = data(1)
         txtBarPattern.Text = data(2)
@@ -44,8 +43,7 @@ Public Class Form1
         ' Make sure the options are set before recognizing the barcode
         SetCheckBoxes()
 
-        Dim data(2) As String
-        data = reader.ReadBarcode(barcode.Image)
+        Dim data As String() = reader.ReadBarcode(barcode.Image)
         txtBarPattern.Text = data(2)
         txtSymbology.Text = ""
         txtDecodedData.Text = ""
@@ -78,8 +76,7 @@ Public Class Form1
 		' Make sure the options are set before recognizing the barcode
 		SetCheckBoxes()
 
-		Dim data(2) As String
-		data = reader.ReadBarcode(barcode.Image)
+		Dim data As String() = reader.ReadBarcode(barcode.Image)
 		txtDecodedData.Text = data(0)
 		txtBarPattern.Text = ""
 		txtSymbology.Text = ""
@@ -90,8 +87,7 @@ Public Class Form1
 		' Make sure the options are set before recognizing the barcode
 		SetCheckBoxes()
 
-		Dim data(2) As String
-		data = reader.ReadBarcode(barcode.Image)
+		Dim data As String() = reader.ReadBarcode(barcode.Image)
 		txtSymbology.Text = data(1)
 		txtBarPattern.Text = ""
 		txtDecodedData.Text = ""
@@ -192,9 +188,9 @@ Public Class Form1
         ' Comparing a String with Nothing treats Nothing as "", so clearing the box sets 0. The
         ' designer's initial "0" reaches the reader through this handler.
         If (txtAngle.Text = Nothing) Then
-            reader.Angle() = 0
+            reader.Angle = 0
         Else
-            reader.Angle() = Val(txtAngle.Text)
+            reader.Angle = Val(txtAngle.Text)
         End If
     End Sub
 
@@ -203,9 +199,9 @@ Public Class Form1
         ' An empty box sets 0. The designer's initial "20" reaches the reader through this
         ' handler.
         If (txtAngleTolerance.Text = Nothing) Then
-            reader.AngleTolerance() = 0
+            reader.AngleTolerance = 0
         Else
-            reader.AngleTolerance() = Val(txtAngleTolerance.Text)
+            reader.AngleTolerance = Val(txtAngleTolerance.Text)
         End If
     End Sub
 
