@@ -470,15 +470,15 @@ namespace IDAutomation.BarcodeDecoder
 			var text = new StringBuilder();
 			for (int i = 0; i < values.Count - 2; i++)
 			{
-				if (values[i] < 43)
+				if (values[i] < Code93Characters.Length)
 				{
 					text.Append(Code93Characters[values[i]]);
 					continue;
 				}
 				// The shifts ($), (%), (/) and (+) pair with the next character as in Code 39 full ASCII.
-				if (i + 1 >= values.Count - 2 || values[i + 1] >= 43)
+				if (i + 1 >= values.Count - 2 || values[i + 1] >= Code93Characters.Length)
 					return null;
-				string pair = "$%/+"[values[i] - 43] + Code93Characters[values[++i]].ToString();
+				string pair = "$%/+"[values[i] - Code93Characters.Length] + Code93Characters[values[++i]].ToString();
 				if (!LookupTables.FullAsciiPairs.ContainsKey(pair))
 					return null;
 				text.Append((string)LookupTables.FullAsciiPairs[pair]);
