@@ -729,14 +729,13 @@ namespace IDAutomation.BarcodeDecoder
 
 			// UPC/EAN digits: L from the left half, G its mirror image, and R like L from the right.
 			LookupTables.UpcEanLCodes = Numbered("3211222121221411113212311114131212133112", 4);
+			LookupTables.UpcEanRCodes = LookupTables.UpcEanLCodes;
 			LookupTables.UpcEanGCodes = new Hashtable();
-			LookupTables.UpcEanRCodes = new Hashtable();
 			foreach (DictionaryEntry entry in LookupTables.UpcEanLCodes)
 			{
 				var mirror = ((string)entry.Key).ToCharArray();
 				Array.Reverse(mirror);
 				LookupTables.UpcEanGCodes[new string(mirror)] = entry.Value;
-				LookupTables.UpcEanRCodes[entry.Key] = entry.Value;
 			}
 			// The parity of EAN-13's left half gives its first digit; that of UPC-E's six digits its
 			// check digit, inverted for number system 1 (value 10 + the check digit).
